@@ -46,26 +46,27 @@ Public Class Form1
     End Try
 
     Try
-      Dim fstream As New System.IO.FileStream(xmlPath.Text, FileMode.Open, FileAccess.Read)
-      Dim sread As New StreamReader(fstream)
+      Using fstream As New System.IO.FileStream(xmlPath.Text, FileMode.Open, FileAccess.Read)
+        Dim sread As New StreamReader(fstream)
 
-      Dim uencode As New UnicodeEncoding()
-      Dim byteSourceText() As Byte = uencode.GetBytes(decryptKey.Text)
+        Dim uencode As New UnicodeEncoding()
+        Dim byteSourceText() As Byte = uencode.GetBytes(decryptKey.Text)
 
-      Dim rijn As New RijndaelManaged()
+        Dim rijn As New RijndaelManaged()
 
-      Dim cstream As New CryptoStream(fstream, _
-                                      rijn.CreateDecryptor(byteSourceText, byteSourceText), _
-                                      CryptoStreamMode.Read)
+        Dim cstream As New CryptoStream(fstream, _
+                                        rijn.CreateDecryptor(byteSourceText, byteSourceText), _
+                                        CryptoStreamMode.Read)
 
-      Dim ds As New DataSet
+        Dim ds As New DataSet
 
-      ds.ReadXml(cstream)
+        ds.ReadXml(cstream)
 
-      sread.Close()
-      fstream.Close()
+        sread.Close()
+        fstream.Close()
 
-      ds.WriteXml(Microsoft.VisualBasic.Left(xmlPath.Text, Len(xmlPath.Text) - 2) & "xml")
+        ds.WriteXml(Microsoft.VisualBasic.Left(xmlPath.Text, Len(xmlPath.Text) - 2) & "xml")
+      End Using
       MsgBox("XML File decrypted succesfully! Decrypted File Location: '" & Microsoft.VisualBasic.Left(xmlPath.Text, Len(xmlPath.Text) - 2) & "xml'", MsgBoxStyle.Information, "Decryption Complete")
     Catch ex As Exception
       mNumError = mNumError + 1
@@ -95,29 +96,34 @@ Public Class Form1
 
     If cmds.Length = 3 Then
 
-      Dim fstream As New System.IO.FileStream(cmds(1), FileMode.Open, FileAccess.Read)
-      Dim sread As New StreamReader(fstream)
+      Try
+        Using fstream As New System.IO.FileStream(cmds(1), FileMode.Open, FileAccess.Read)
+          Dim sread As New StreamReader(fstream)
 
-      Dim uencode As New UnicodeEncoding()
-      Dim byteSourceText() As Byte = uencode.GetBytes(cmds(2))
+          Dim uencode As New UnicodeEncoding()
+          Dim byteSourceText() As Byte = uencode.GetBytes(cmds(2))
 
-      Dim rijn As New RijndaelManaged()
+          Dim rijn As New RijndaelManaged()
 
-      Dim cstream As New CryptoStream(fstream, _
-                                      rijn.CreateDecryptor(byteSourceText, byteSourceText), _
-                                      CryptoStreamMode.Read)
+          Dim cstream As New CryptoStream(fstream, _
+                                          rijn.CreateDecryptor(byteSourceText, byteSourceText), _
+                                          CryptoStreamMode.Read)
 
-      Dim ds As New DataSet
+          Dim ds As New DataSet
 
-      ds.ReadXml(cstream)
+          ds.ReadXml(cstream)
 
-      sread.Close()
-      fstream.Close()
+          sread.Close()
+          fstream.Close()
 
-      ds.WriteXml(Microsoft.VisualBasic.Left(cmds(1), Len(cmds(1)) - 2) & "xml")
-      Application.Exit()
-      Me.Close()
-      End
+          ds.WriteXml(Microsoft.VisualBasic.Left(cmds(1), Len(cmds(1)) - 2) & "xml")
+        End Using
+        Application.Exit()
+        Me.Close()
+        End
+      Catch ex As Exception
+        MsgBox(ex.Message.ToString, MsgBoxStyle.Critical, "Decrypt Error")
+      End Try
 
     End If
 

@@ -74,6 +74,7 @@ Public Class Form1Tests
       Assert.Equal("No XML file path provided", Decrypt(form, "", Key))
       Assert.Equal("No Decryption Key provided", Decrypt(form, ppPath, ""))
       Assert.Equal("Decrypt Error", Decrypt(form, ppPath, "wrongkey"))
+      File.Open(ppPath, FileMode.Open, FileAccess.ReadWrite).Close()
     End Using
     Assert.False(File.Exists(XmlPathOf(ppPath)))
   End Sub
@@ -88,9 +89,14 @@ Public Class Form1Tests
   End Sub
 
   <Fact>
-  Public Sub CommandLineDecryptsAndExits()
+  Public Sub CommandLineDecryptsAndExitsOrReportsAWrongKey()
     Dim ppPath As String = MakePpFile()
     Dim exe As String = New Uri(GetType(Form1).Assembly.CodeBase).LocalPath
+    Using program As Process = Process.Start("mono", """" & exe & """ """ & ppPath & """ wrongkey")
+      ' The error's message box keeps the program open.
+      Assert.False(program.WaitForExit(5000))
+      program.Kill()
+    End Using
     Using program As Process = Process.Start("mono", """" & exe & """ """ & ppPath & """ " & Key)
       Assert.True(program.WaitForExit(30000))
     End Using
