@@ -134,7 +134,7 @@ Public Class Form1
   End Sub
 
   Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
-    Dim frmAbout As Object = New About
+    Dim frmAbout As New About
     frmAbout.ShowDialog(Me)
   End Sub
 
