@@ -50,12 +50,12 @@ Public Class Form1
         Dim sread As New StreamReader(fstream)
 
         Dim uencode As New UnicodeEncoding()
-        Dim byteSourceText() As Byte = uencode.GetBytes(decryptKey.Text)
+        Dim byteKey() As Byte = uencode.GetBytes(decryptKey.Text)
 
         Dim rijn As New RijndaelManaged()
 
         Dim cstream As New CryptoStream(fstream, _
-                                        rijn.CreateDecryptor(byteSourceText, byteSourceText), _
+                                        rijn.CreateDecryptor(byteKey, byteKey), _
                                         CryptoStreamMode.Read)
 
         Dim ds As New DataSet
@@ -101,12 +101,12 @@ Public Class Form1
           Dim sread As New StreamReader(fstream)
 
           Dim uencode As New UnicodeEncoding()
-          Dim byteSourceText() As Byte = uencode.GetBytes(cmds(2))
+          Dim byteKey() As Byte = uencode.GetBytes(cmds(2))
 
           Dim rijn As New RijndaelManaged()
 
           Dim cstream As New CryptoStream(fstream, _
-                                          rijn.CreateDecryptor(byteSourceText, byteSourceText), _
+                                          rijn.CreateDecryptor(byteKey, byteKey), _
                                           CryptoStreamMode.Read)
 
           Dim ds As New DataSet
