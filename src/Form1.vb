@@ -47,8 +47,6 @@ Public Class Form1
 
     Try
       Using fstream As New System.IO.FileStream(xmlPath.Text, FileMode.Open, FileAccess.Read)
-        Dim sread As New StreamReader(fstream)
-
         Dim uencode As New UnicodeEncoding()
         Dim byteKey() As Byte = uencode.GetBytes(decryptKey.Text)
 
@@ -62,7 +60,6 @@ Public Class Form1
 
         ds.ReadXml(cstream)
 
-        sread.Close()
         fstream.Close()
 
         ds.WriteXml(Microsoft.VisualBasic.Left(xmlPath.Text, Len(xmlPath.Text) - 2) & "xml")
@@ -98,8 +95,6 @@ Public Class Form1
 
       Try
         Using fstream As New System.IO.FileStream(cmds(1), FileMode.Open, FileAccess.Read)
-          Dim sread As New StreamReader(fstream)
-
           Dim uencode As New UnicodeEncoding()
           Dim byteKey() As Byte = uencode.GetBytes(cmds(2))
 
@@ -113,7 +108,6 @@ Public Class Form1
 
           ds.ReadXml(cstream)
 
-          sread.Close()
           fstream.Close()
 
           ds.WriteXml(Microsoft.VisualBasic.Left(cmds(1), Len(cmds(1)) - 2) & "xml")
